@@ -315,7 +315,7 @@ Public Class frmHerbsCarManagement
             pelnodexModComSpread.modComSpread.CellX(Me.sprList.ActiveSheet, myRow, "진료일자").Value = Format(Val(hcdM.ymd), "0000-00-00")
             pelnodexModComSpread.modComSpread.CellX(Me.sprList.ActiveSheet, myRow, "외/입").Value = If(Trim(hcdM.Weibgu) = "1", "입원", "외래")
             pelnodexModComSpread.modComSpread.CellX(Me.sprList.ActiveSheet, myRow, "차트번호").Value = Trim(hcdM.chart)
-            pelnodexModComSpread.modComSpread.CellX(Me.sprList.ActiveSheet, myRow, "진료실").Value = Trim(hcdM.Jinchal) & " " & jinchalMyungSeek(hcdM.Jinchal, hcdM.ymd, "")
+            pelnodexModComSpread.modComSpread.CellX(Me.sprList.ActiveSheet, myRow, "진료실").Value = Trim(hcdM.Jinchal) & " " & jinchalNameSeek(hcdM.Jinchal, hcdM.ymd)
             pelnodexModComSpread.modComSpread.CellX(Me.sprList.ActiveSheet, myRow, "수진자명").Value = Trim(hcdM.suname)
             pelnodexModComSpread.modComSpread.CellX(Me.sprList.ActiveSheet, myRow, "성").Value = Trim(hcdM.Sex)
             pelnodexModComSpread.modComSpread.CellX(Me.sprList.ActiveSheet, myRow, "생년월일").Value = Format(Val(hcdM.birthDay), "0000-00-00")

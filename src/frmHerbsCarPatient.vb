@@ -1,4 +1,4 @@
-Imports cspModComSpread.modComSpread
+Imports pelnodexModComSpread.modComSpread
 Imports renmeLin.modHerbsCarStructure
 
 Public Class frmHerbsCarPatient

@@ -17,7 +17,7 @@ Module modHerbsCar
         Dim myKiho = WKSREC(hcdM.saup).Yoyangno
         ' The receipt number is written onto hcdM before the empty-list check, so the caller sees
         ' the new acceptNO even when no request is sent.
-        hcdM.acceptNO = clsCalcModule.aceeptNOSeek(hcdM.chart, "07", hcdM.ymd)
+        hcdM.acceptNO = acceptNOSeek(hcdM.chart, "07", hcdM.ymd)
         ' A prescription with no ingredient rows is not sent; the function returns False without a
         ' message.
         If cddL.Count < 1 Then Return False
@@ -303,7 +303,7 @@ Public Class cls출생통보연동
     End Function
 
     Public Function birthInfoSubmitListSend(Saup As String, Symd As String, Eymd As String, Optional ousrR As userRecord = Nothing, Optional sCancel As String = "N", Optional oStatus As String = "") As Boolean
-        Return True
+        Return birthInfoSubmitList(WKSREC(Saup).Yoyangno, Symd, Eymd, sCancel, oStatus)
     End Function
 
     ''' <summary>

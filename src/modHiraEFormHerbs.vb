@@ -1,7 +1,7 @@
-Imports cspModCommon.modCommon
-Imports cspModCommon.BaseListData
-Imports cspModCommon.WjData
-Imports cspModCommon
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModCommon.BaseListData
+Imports pelnodexModCommon.WjData
+Imports pelnodexModCommon
 
 Imports HIRA.DynamicEntry
 Imports HIRA.DynamicEntry.Model

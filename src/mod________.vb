@@ -1,5 +1,5 @@
-Imports cspModCommon
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
 Imports HIRA.DynamicEntry.Model
 Imports HIRA.DynamicEntry.ResponseModel
 Imports MySql.Data.MySqlClient
