@@ -90,7 +90,7 @@ Module Program
             Return arr
         End If
         If t.IsValueType AndAlso Not t.IsPrimitive Then
-            Dim o = Activator.CreateInstance(t)
+            Dim o As ValueType = CType(Activator.CreateInstance(t), ValueType)
             For Each kv In s.Split(";"c).Where(Function(x) x.Contains("="))
                 Dim f = t.GetField(kv.Split("="c)(0))
                 f.SetValue(o, Convert.ChangeType(kv.Substring(kv.IndexOf("="c) + 1), f.FieldType))

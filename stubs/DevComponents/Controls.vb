@@ -1,6 +1,5 @@
 ' Stands in for DotNetBar's form, button, label, panels and editors (OfficeForm, ButtonX, LabelX, PanelEx,
 ' GroupPanel, ProgressBarX, ComboBoxEx, CheckBoxX, TextBoxX) as the WinForms controls they resemble.
-Imports System.ComponentModel
 
 Namespace DevComponents.DotNetBar
     Public Class OfficeForm
@@ -22,6 +21,7 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property BackgroundStyle As New ElementStyle
         Public Property Symbol As String = ""
         Public Property SymbolSize As Single
+        Private _textAlignment As StringAlignment
 
         Public Sub New()
             TextAlign = ContentAlignment.MiddleLeft
@@ -29,9 +29,10 @@ Namespace DevComponents.DotNetBar
 
         Public Property TextAlignment As StringAlignment
             Get
-                Return CType(Array.IndexOf({ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight}, TextAlign), StringAlignment)
+                Return _textAlignment
             End Get
             Set(value As StringAlignment)
+                _textAlignment = value
                 TextAlign = {ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight}(value)
             End Set
         End Property
