@@ -5,6 +5,8 @@ Namespace DevComponents.DotNetBar
     Public Class OfficeForm
         Inherits Form
         Public Property EnableGlass As Boolean
+        ' The forms set their heights for the maker's font; kept as designed, not scaled to Mono's font.
+        Public Shadows Property AutoScaleMode As AutoScaleMode
     End Class
 
     Public Class ButtonX
