@@ -3,8 +3,9 @@ USE clinic;
 INSERT INTO users (user_id, user_name) VALUES ('admin', '관리자');
 INSERT INTO wj (wj_chart, wj_suname, wj_jumin, wj_birthday) VALUES
   ('00000001', '홍길동', '8001011234567', '19800101'), ('00000002', '김영희', '9002022345678', '19900202');
-INSERT INTO doctor (doctor_saup, doctor_code, doctor_myung, doctor_name, doctor_meonheo, doctor_ymd, doctor_jungji) VALUES
-  ('01', '01', '1진료실', '김한의', '12345', '20200101', '');
+INSERT INTO doctor (doctor_saup, doctor_code, doctor_kwamok, doctor_myung, doctor_name, doctor_meonheo, doctor_ymd, doctor_jungji) VALUES
+  ('01', '01', '', '1진료실', '김한의', '12345', '20200101', ''),
+  ('01', '02', '80', '2진료실', '박한의', '23456', '20200101', '');
 INSERT INTO bh (bh_chart, bh_yuhyung, bh_chymd, bh_acceptno) VALUES ('00000001', '07', '20261201', '2026123456');
 INSERT INTO jk (jk_yscode, jk_ycode, jk_ymd) VALUES ('C0001', '40701', '20200101');
 INSERT INTO herbsrx (rx_chart, rx_yuhyung, rx_gongsang, rx_ymd, rx_yoyangkiho, rx_pr_meonheo, rx_weibgu, rx_sim, rx_chongto,

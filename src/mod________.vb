@@ -194,8 +194,8 @@ Module mod일차의료만성질환
         Dim sql As String = " SELECT * FROM chronicdispatient "
         sql = sql & vbLf & " WHERE cdp_saup = '" & SqlText(Saup) & "' "
         sql = sql & vbLf & " AND cdp_chart = '" & SqlText(Chart) & "' "
-        sql = sql & vbLf & " AND ( cdp_usestadd = '' OR cdp_usestadd >= '" & SqlText(Ymd) & "' ) "
-        sql = sql & vbLf & " AND ( cdp_regenddd = '' OR  cdp_regenddd <= '" & SqlText(Ymd) & "' ) "
+        sql = sql & vbLf & " AND ( cdp_usestadd = '' OR cdp_usestadd <= '" & SqlText(Ymd) & "' ) "
+        sql = sql & vbLf & " AND ( cdp_regenddd = '' OR  cdp_regenddd >= '" & SqlText(Ymd) & "' ) "
         sql = sql & vbLf & " AND cdp_dc <> '1' "
         ' Row 0 is the one with the greatest cdp_usestadd compared as a string, and blank start
         ' dates sort last under DESC. cdpChartExist repeats these conditions and must be kept in
@@ -221,8 +221,8 @@ Module mod일차의료만성질환
         Dim sql As String = " SELECT * FROM chronicdispatient "
         sql = sql & vbLf & " WHERE cdp_saup = '" & SqlText(Saup) & "' "
         sql = sql & vbLf & " AND cdp_chart = '" & SqlText(Chart) & "' "
-        sql = sql & vbLf & " AND ( cdp_usestadd = '' OR cdp_usestadd >= '" & SqlText(Ymd) & "' ) "
-        sql = sql & vbLf & " AND ( cdp_regenddd = '' OR  cdp_regenddd <= '" & SqlText(Ymd) & "' ) "
+        sql = sql & vbLf & " AND ( cdp_usestadd = '' OR cdp_usestadd <= '" & SqlText(Ymd) & "' ) "
+        sql = sql & vbLf & " AND ( cdp_regenddd = '' OR  cdp_regenddd >= '" & SqlText(Ymd) & "' ) "
         sql = sql & vbLf & " AND cdp_dc <> '1' "
         sql = sql & vbLf & " ORDER BY cdp_usestadd DESC "
 
