@@ -331,7 +331,7 @@ ORDER BY cl_ymd ASC, cl_weibgu ASC, cl_chart ASC, cl_yuhyung ASC, cl_jinchal ASC
                     CellX(sprList.Sheets(0), rowCnt, "전산코드").Text = cl.yCode
                     CellX(sprList.Sheets(0), rowCnt, "약수가명칭").Text = cl.ysMyung
 
-                    CellX(sprList.Sheets(0), rowCnt, "상병코드").Text = Join(cl.skCodes, "/")
+                    CellX(sprList.Sheets(0), rowCnt, "상병코드").Text = Mid(Join(cl.skCodes, "/"), 2)
 
                     CellX(sprList.Sheets(0), rowCnt, "Auto").Text = cl.Auto
 
@@ -555,6 +555,7 @@ ORDER BY cl_ymd ASC, cl_weibgu ASC, cl_chart ASC, cl_yuhyung ASC, cl_jinchal ASC
                 If e.Button = Windows.Forms.MouseButtons.Right Then
                     Dim yuhyung As String
                     yuhyung = Trim(.Cells(e.Row, .Columns("유형2").Index).Value)
+                    mnuTimeInput.Visible = (yuhyung = "07")
                     mnubChuna.SetContextMenuEx(sprList, mnuSelectMenu)
                 Else
                     Select Case e.Column

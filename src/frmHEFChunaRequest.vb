@@ -55,7 +55,7 @@ Public Class frmHEFChunaRequest
         dtpYmd.Value = Format(Val(clR.Ymd), "0000-00-00")
         txtDocName.Text = clR.docName
         txtDocLicense.Text = clR.docLicense
-        txtSkcode.Text = Join(clR.skCodes, "/")
+        txtSkcode.Text = Mid(Join(clR.skCodes, "/"), 2)
         txtYscode.Text = clR.ysCode
         txtYcode.Text = clR.yCode
         txtYsmyung.Text = clR.ysMyung
