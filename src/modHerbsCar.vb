@@ -286,19 +286,19 @@ End Module
 Public Class cls출생통보연동
     Public Function birthInfoSubmitSend(Saup As String, motherJumin As String, motherName As String, babyJumin As String, babyName As String, babyBirthDay As String, babySex As String, Optional ousrR As userRecord = Nothing, Optional babyGubun As String = "", Optional babySeq As String = "", Optional birthTime As String = "") As Boolean
         Dim result As Boolean = False
-        result = birthInfoSend(Saup, motherJumin, motherName, babyJumin, babyName, babyBirthDay, babySex, babyGubun, babySeq, birthTime, Nothing)
+        result = birthInfoSend(Saup, motherJumin, motherName, babyJumin, babyName, babyBirthDay, babySex, babyGubun, babySeq, birthTime, ousrR)
         Return result
     End Function
 
     Public Function birthInfoSubmitStatusSend(bilAuto As Double, Optional ousrR As userRecord = Nothing) As Boolean
         Dim result As Boolean = False
-        result = birthInfoSatusSend(bilAuto, Nothing)
+        result = birthInfoSatusSend(bilAuto, ousrR)
         Return result
     End Function
 
     Public Function birthInfoSubmitCancelSend(bilAuto As Double, Optional ousrR As userRecord = Nothing) As Boolean
         Dim result As Boolean = False
-        result = birthInfoCancelSend(bilAuto, Nothing)
+        result = birthInfoCancelSend(bilAuto, ousrR)
         Return result
     End Function
 

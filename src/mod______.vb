@@ -40,7 +40,7 @@ Module mod출생통보연동
 
         obilM.Status = "1"
 
-        Call pelnodexModCommon.birthInfoListProcedure.bilTableStatusUpdate(obilM, Nothing)
+        Call pelnodexModCommon.birthInfoListProcedure.bilTableStatusUpdate(obilM, ousrR)
 
         Return True
     End Function
@@ -60,7 +60,7 @@ Module mod출생통보연동
 
         ' The local row is removed only after the service confirms the delete, so a failed cancel
         ' leaves it listed.
-        Call pelnodexModCommon.birthInfoListProcedure.bilTableDelete(obilM, Nothing)
+        Call pelnodexModCommon.birthInfoListProcedure.bilTableDelete(obilM, ousrR)
 
         Return True
     End Function
