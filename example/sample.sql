@@ -11,9 +11,9 @@ INSERT INTO jk (jk_yscode, jk_ycode, jk_ymd) VALUES ('C0001', '40701', '20200101
 INSERT INTO herbsrx (rx_chart, rx_yuhyung, rx_gongsang, rx_ymd, rx_yoyangkiho, rx_pr_meonheo, rx_weibgu, rx_sim, rx_chongto,
   rx_skcode, rx_skgubun, rx_code, rx_gubun, rx_gu) VALUES
   ('00000001', '04', '', '20261216', '12345678', '12345', '2', 'Y', 10, 'U2231', '1', '1', '1', '1');
-INSERT INTO hcheopdata (cd_jrauto, cd_saup, cd_chart, cd_ymd, cd_chongto, cd_cheop, cd_chcode, cd_myung, cd_skcode, cd_skgubun,
+INSERT INTO hcheopdata (cd_jrauto, cd_saup, cd_chart, cd_ymd, cd_acceptno, cd_chongto, cd_cheop, cd_chcode, cd_myung, cd_skcode, cd_skgubun,
   cd_skname, cd_tangjeon, cd_bangje, cd_byeonjeung, cd_agree, cd_status, cd_dc, cd_inuser) VALUES
-  (2, '01', '00000001', '20261216', 10, 20, 'H001', '소시호탕', 'S134', '1', '목의 염좌', '1', '01', 'B01', 'Y', '0', '0', 'admin');
+  (2, '01', '00000001', '20261216', '2026123456', 10, 20, 'H001', '소시호탕', 'S134', '1', '목의 염좌', '1', '01', 'B01', '1', '0', '0', 'admin');
 INSERT INTO hcheopdatalist (cdl_cdauto, cdl_sungbun, cdl_yakje, cdl_volumn) VALUES (1, 'H0101', '시호', 8), (1, 'H0102', '황금', 3);
 USE mis01;
 INSERT INTO jr202612 (jr_saup, jr_weibgu, jr_chart, jr_yuhyung, jr_jinchal, jr_ymd, jr_suname, jr_sex, jr_birthday, jr_age, jr_jumin,

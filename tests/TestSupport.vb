@@ -105,7 +105,12 @@ Public NotInheritable Class DialogAnswerer
                 f.DialogResult = DialogResult.Cancel
             Else
                 Seen.Add(desc)
-                _answers.Dequeue()(f)
+                Try
+                    _answers.Dequeue()(f)
+                Catch ex As Exception
+                    Unexpected.Add(desc & "|" & ex.Message)
+                    f.DialogResult = DialogResult.Cancel
+                End Try
             End If
             Return
         Next
