@@ -18,8 +18,8 @@ Public Class clsHiraEFormHerbs
         Return modHiraEFormHerbs.herbsPatientListRequest(yoyangKiho, Symd, Eymd, Yuhyung, Gongsang, Weibgu, Jumin, Meonheo, "")
     End Function
 
-    Public Function herbsPatientCount(ByVal yoyangKiho As String, ByVal Jumin As String, Ymd As String, ByVal Yuhyung As String, Gongsang As String) As Integer
-        Return modHiraEFormHerbs.herbsPatientCountRequest(yoyangKiho, Jumin, Ymd, Yuhyung, Gongsang, "", "")
+    Public Function herbsPatientCount(ByVal yoyangKiho As String, ByVal Jumin As String, Ymd As String, ByVal Yuhyung As String, Gongsang As String, Optional ByVal Disease As String = "", Optional ByVal Gu As String = "") As Integer
+        Return modHiraEFormHerbs.herbsPatientCountRequest(yoyangKiho, Jumin, Ymd, Yuhyung, Gongsang, Disease, Gu)
     End Function
 
     Public Function herbsServer() As Boolean

@@ -12,6 +12,8 @@ Namespace DevComponents.DotNetBar
     Public Class ButtonX
         Inherits Button
         Public Property ColorTable As eButtonColor
+        ' The button is drawn by its ColorTable; the designer's BackColor changes nothing.
+        Public Shadows Property BackColor As Color
         Public Property Style As eDotNetBarStyle
         Public Property Symbol As String = ""
         Public Property SymbolColor As Color
