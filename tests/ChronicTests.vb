@@ -1,6 +1,5 @@
 ' The chronic-disease programme (cls일차의료만성질환, mod일차의료만성질환, frm만성질환대상자) and clsHiraEFormBase.agentSelectLink.
 Imports System.IO
-Imports System.Reflection
 Imports renmeLin
 Imports renmeLin.mod일차의료만성질환
 Imports pelnodexModCommon.modCommon
@@ -15,15 +14,8 @@ Public Class ChronicTests
 
     ' The agency's register: each row is "patNm|patBth|telno|cycOno|sno[|useStaDd|regEndDd]".
     Private Shared Sub Register(ParamArray rows As String())
-        Dim t As New DataTable
-        For Each c In {"ykiho", "cycOno", "sno", "patNm", "patBth", "telno", "sexTpCd", "chronDsCd", "cycStepCd", "riskMgmtlxTpCd", "useStaDd", "regEndDd"}
-            t.Columns.Add(c)
-        Next
-        For Each r In rows
-            Dim v = (r & "||").Split("|"c)
-            t.Rows.Add(Db.Kiho, v(3), v(4), v(0), v(1), v(2), "1", "01", "01", "2", v(5), v(6))
-        Next
-        Db.AgencyWrite("tgtp", t)
+        Db.AgencyWrite("tgtp", {"patNm", "patBth", "telno", "cycOno", "sno", "useStaDd", "regEndDd", "ykiho", "sexTpCd", "chronDsCd", "cycStepCd", "riskMgmtlxTpCd"},
+                       rows.Select(Function(r) String.Join("|", (r & "||").Split("|"c).Take(7)) & $"|{Db.Kiho}|1|01|01|2").ToArray())
     End Sub
 
     Private Shared Function Cell(r As DataRow, col As String) As String
@@ -37,13 +29,7 @@ Public Class ChronicTests
     ' Double-clicks a data row of the dialog's grid, as the user picks a patient.
     Private Shared Function Pick(row As Integer) As Action(Of Form)
         Return Sub(f)
-                   Dim g = DialogAnswerer.Find(Of FarPoint.Win.Spread.FpSpread)(f, "sprList")
-                   Dim hh = 0
-                   For r = 0 To g.ActiveSheet.ColumnHeader.RowCount - 1
-                       hh += CInt(g.ActiveSheet.ColumnHeader.Rows.Get(r).Height)
-                   Next
-                   GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).
-                       Invoke(g, {New MouseEventArgs(MouseButtons.Left, 2, 46, hh + row * 20 + 5, 0)})
+                   DialogAnswerer.PressCell(DialogAnswerer.Find(Of FarPoint.Win.Spread.FpSpread)(f, "sprList"), row, 0, 2)
                End Sub
     End Function
 

@@ -32,14 +32,8 @@ Public Class ChunaScreenTests
 
     ''' <summary>Claims the agency already holds: "jumin|date" each, health insurance.</summary>
     Private Shared Sub AgencyHolds(ParamArray claims As String())
-        Dim t As New DataTable
-        For Each c In {"YKIHO", "PAT_NM", "PAT_JNO", "DIAG_DD", "INSUP_TP_CD", "DR_LCS_NO", "MDFEE_CD", "DEL_YN"}
-            t.Columns.Add(c)
-        Next
-        For Each c In claims
-            t.Rows.Add(Db.Kiho, "x", c.Split("|"c)(0), c.Split("|"c)(1), "4", "12345", "40701", "N")
-        Next
-        Db.AgencyWrite("chuna", t)
+        Db.AgencyWrite("chuna", {"PAT_JNO", "DIAG_DD", "YKIHO", "PAT_NM", "INSUP_TP_CD", "DR_LCS_NO", "MDFEE_CD", "DEL_YN"},
+                       claims.Select(Function(c) $"{c}|{Db.Kiho}|x|4|12345|40701|N").ToArray())
     End Sub
 
     Private Shared Function Status(auto As Long) As String
@@ -63,19 +57,6 @@ Public Class ChunaScreenTests
     Private Shared Function Listed(f As frmHEFChunaManagement) As Long()
         Return Enumerable.Range(0, f.sprList.ActiveSheet.RowCount).Select(Function(r) CLng(Cell(f, r, "Auto").Text)).ToArray()
     End Function
-
-    ''' <summary>A left mouse press on a cell (row -1: the column header), as the grid receives it.</summary>
-    Private Shared Sub ClickCell(f As frmHEFChunaManagement, row As Integer, col As Integer)
-        Dim s = f.sprList.ActiveSheet, x = 36 + CInt(s.Columns(col).Width) \ 2
-        For c = 0 To col - 1
-            If s.Columns(c).Visible Then x += CInt(s.Columns(c).Width)
-        Next
-        Raise(f.sprList, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, 30 + row * 20, 0))
-    End Sub
-
-    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
-        GetType(Control).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
-    End Sub
 
     <Fact>
     Public Sub HiraSubmitSendPressedSendsTheRowAndMarksItSent()
@@ -133,7 +114,7 @@ Public Class ChunaScreenTests
             {Cell(f, 0, "진료일자").Text, Cell(f, 1, "진료일자").Text, Cell(f, 1, "차트번호").Text, Cell(f, 1, "수진자명").Text,
              Cell(f, 1, "유형").Text, Cell(f, 1, "진료실").Text})
         Assert.Equal("제출", DirectCast(Cell(f, 1, "제출").CellType, ButtonCellType).Text)
-        ClickCell(f, 1, 8)
+        DialogAnswerer.PressCell(f.sprList, 1, 8)
         Assert.Equal(True, Cell(f, 1, "선택").Value)
         Using d As New DialogAnswerer(DialogAnswerer.Reply(DialogResult.Yes))
             f.cmdSubmit0.PerformClick()
@@ -162,7 +143,7 @@ Public Class ChunaScreenTests
         Assert.Equal({False, True}, {f.cmdSubmit0.Enabled, f.cmdSubmit1.Enabled})
         Dim bt = DirectCast(Cell(f, 0, "제출").CellType, ButtonCellType)
         Assert.Equal(("취소", Color.Red), (bt.Text, bt.TextColor))
-        ClickCell(f, -1, 8)
+        DialogAnswerer.PressCell(f.sprList, -1, 8)
         Assert.Equal(True, Cell(f, 0, "선택").Value)
         Using d As New DialogAnswerer(DialogAnswerer.Reply(DialogResult.Yes))
             f.cmdSubmit1.PerformClick()
@@ -178,7 +159,7 @@ Public Class ChunaScreenTests
         Dim car = AddRow("00000001", yuhyung:="07"), auto = AddRow("00000002")
         Dim f = OpenScreen()
         Assert.Equal({car, auto}, Listed(f))
-        ClickCell(f, 0, 2)
+        DialogAnswerer.PressCell(f.sprList, 0, 2)
         Using d As New DialogAnswerer(Sub(dlg)
                                           DialogAnswerer.Find(Of DateTimePicker)(dlg, "dtpSTime").Value = #12/16/2026 09:30#
                                           DialogAnswerer.Find(Of DateTimePicker)(dlg, "dtpETime").Value = #12/16/2026 09:50#
@@ -191,7 +172,7 @@ Public Class ChunaScreenTests
         Assert.Equal({"202612160930", "202612160950", "0", "tester"}, {r("cl_sdate"), r("cl_edate"), r("cl_status"), r("cl_upuser")})
         Assert.Equal(0, Db.Agency("chuna").Rows.Count)
         Using d As New DialogAnswerer(DialogAnswerer.Reply(DialogResult.Yes), DialogAnswerer.Click("cmdSend"))
-            ClickCell(f, 1, 9)
+            DialogAnswerer.PressCell(f.sprList, 1, 9)
             Assert.Equal({Box & "해당추나요법을 심평원에 제출하시겠습니까?", "한방추나요법 자료제출|"}, d.Seen)
         End Using
         Assert.Equal("1", Status(auto))
@@ -262,7 +243,7 @@ Public Class ChunaScreenTests
         f.cmdSeek.PerformClick()
         Assert.Equal({two}, Listed(f))
         f.txtChart.Text = "1"
-        Raise(f.txtChart, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.txtChart, {New KeyEventArgs(Keys.Enter)})
         Assert.Equal("00000001 (홍길동)", f.txtChart.Text)
         f.cmdSeek.PerformClick()
         Assert.Equal({one}, Listed(f))

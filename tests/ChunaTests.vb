@@ -50,14 +50,8 @@ Public Class ChunaTests
 
     ' The claims the agency holds, each "PAT_JNO|DIAG_DD|INSUP_TP_CD|ACDT_RCV_NO|MDFEE_CD|DEL_YN".
     Private Shared Sub Claims(ParamArray rows As String())
-        Dim t As New DataTable
-        For Each c In {"YKIHO", "PAT_NM", "PAT_JNO", "DIAG_DD", "INSUP_TP_CD", "ACDT_RCV_NO", "MDFEE_CD", "DEL_YN"}
-            t.Columns.Add(c)
-        Next
-        For Each r In rows
-            t.Rows.Add({Db.Kiho, "홍길동"}.Concat(r.Split("|"c)).Cast(Of Object).ToArray())
-        Next
-        Db.AgencyWrite("chuna", t)
+        Db.AgencyWrite("chuna", {"YKIHO", "PAT_NM", "PAT_JNO", "DIAG_DD", "INSUP_TP_CD", "ACDT_RCV_NO", "MDFEE_CD", "DEL_YN"},
+                       rows.Select(Function(r) $"{Db.Kiho}|홍길동|{r}").ToArray())
     End Sub
 
     Private Shared Function AgencyDel() As String()

@@ -48,16 +48,7 @@ Public Class HerbsCarTests
         Return Db.Agency("carpcmd").Rows.Cast(Of DataRow)().Select(Function(r) $"{r("SNO")}|{r("MDHR_PRD_CD")}|{r("USE_QTY")}|{r("DEL_YN")}").ToArray()
     End Function
 
-    Private Shared Function AgencyCar(ParamArray rows As String()) As DataTable
-        Dim t As New DataTable
-        For Each c In {"YKIHO", "PAT_JNO", "DIAG_DD", "ACDT_RCV_NO", "SNO", "MDCT_DDCNT", "MDHR_PRD_CD", "USE_QTY", "DEL_YN"}
-            t.Columns.Add(c)
-        Next
-        For Each r In rows
-            t.Rows.Add(r.Split("|"c))
-        Next
-        Return t
-    End Function
+    Private Shared ReadOnly CarCols As String() = {"YKIHO", "PAT_JNO", "DIAG_DD", "ACDT_RCV_NO", "SNO", "MDCT_DDCNT", "MDHR_PRD_CD", "USE_QTY", "DEL_YN"}
 
     Private Shared Function PatientRows(f As Form) As String()
         Dim s = DialogAnswerer.Find(Of FpSpread)(f, "sprList").ActiveSheet
@@ -79,17 +70,6 @@ Public Class HerbsCarTests
         Return Enumerable.Range(0, s.RowCount).Select(Function(r) $"{s.CellX(r, "진료일자").Value}|{s.CellX(r, "차트번호").Value}|{s.CellX(r, "수진자명").Value}|{s.CellX(r, "진료실").Value}|{DirectCast(s.CellX(r, "제출").CellType, CellType.ButtonCellType).Text}").ToArray()
     End Function
 
-    ''' <summary>A left mouse-down on a cell of the grid (row -1: the column header), as the grid stand-in takes it.</summary>
-    Private Shared Sub GridClick(spr As FpSpread, row As Integer, tag As String)
-        Dim s = spr.ActiveSheet, col = s.Columns(tag).Index, x = 36
-        For c = 0 To col - 1
-            If s.Columns(c).Visible Then x += CInt(s.Columns(c).Width)
-        Next
-        Dim y = CInt(s.ColumnHeader.Rows.Get(0).Height) + If(row < 0, -10, row * 20 + 10)
-        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
-            Invoke(spr, {New MouseEventArgs(MouseButtons.Left, 1, x + CInt(s.Columns(col).Width) \ 2, y, 0)})
-    End Sub
-
     <Fact>
     Public Sub HerbsCarSubmitSendsThePrescriptionAndMarksItSent()
         Dim cd = Rx("00000001", "20261216")
@@ -106,7 +86,7 @@ Public Class HerbsCarTests
     Public Sub HerbsCarCancelWithdrawsTheSentPrescription()
         Dim cd = Rx("00000001", "20261216")
         Db.Exec($"UPDATE hcheopdata SET cd_status = '1', cd_etc1 = '1' WHERE cd_auto = {cd}")
-        Db.AgencyWrite("carpcmd", AgencyCar($"{Kiho}|{J1}|20261216|A-1|1|10|H0101|80|N", $"{Kiho}|{J1}|20261216|A-1|1|10|H0102|50|N"))
+        Db.AgencyWrite("carpcmd", CarCols, $"{Kiho}|{J1}|20261216|A-1|1|10|H0101|80|N", $"{Kiho}|{J1}|20261216|A-1|1|10|H0102|50|N")
         Using d As New DialogAnswerer()
             Assert.True(New renmeLin.clsHerbsCar().herbsCarCancel(cd, user))
             Assert.Empty(d.Unexpected)
@@ -117,8 +97,8 @@ Public Class HerbsCarTests
 
     <Fact>
     Public Sub HerbsCarPatientListShowsThePatientsPrescriptions()
-        Db.AgencyWrite("carpcmd", AgencyCar($"{Kiho}|{J1}|20261216|A-1|1|10|H0101|80|N", $"{Kiho}|{J1}|20261216|A-1|1|10|H0102|50|N",
-            $"99999999|{J1}|20261110|A-1|1|5|H0101|40|N", $"{Kiho}|{J1}|20261220|A-1|2|7|H0101|40|N", $"{Kiho}|{J1}|20261201|A-1|3|3|H0101|40|Y"))
+        Db.AgencyWrite("carpcmd", CarCols, $"{Kiho}|{J1}|20261216|A-1|1|10|H0101|80|N", $"{Kiho}|{J1}|20261216|A-1|1|10|H0102|50|N",
+            $"99999999|{J1}|20261110|A-1|1|5|H0101|40|N", $"{Kiho}|{J1}|20261220|A-1|2|7|H0101|40|N", $"{Kiho}|{J1}|20261201|A-1|3|3|H0101|40|Y")
         Dim shown As String() = Nothing, title = ""
         Using d As New DialogAnswerer(Sub(f)
                                           title = f.Text : shown = PatientRows(f)
@@ -151,7 +131,7 @@ Public Class HerbsCarTests
         Dim f = OpenScreen()
         Using d As New DialogAnswerer(DialogAnswerer.Reply(DialogResult.Yes), DialogAnswerer.Reply(DialogResult.Yes), DialogAnswerer.Reply(DialogResult.Yes))
             DialogAnswerer.FindButton(f, "조회").PerformClick()
-            GridClick(f.sprList, -1, "선택")
+            DialogAnswerer.PressCell(f.sprList, -1, f.sprList.ActiveSheet.Columns("선택").Index)
             Assert.True(CBool(f.sprList.ActiveSheet.CellX(1, "선택").Value))
             f.cmdSubmit0.PerformClick()
             Assert.Empty(Listed(f))
@@ -161,11 +141,11 @@ Public Class HerbsCarTests
             Assert.True(f.cmdSubmit1.Enabled)
             Dim rows = Listed(f)
             Assert.Equal({"취소", "취소"}, rows.Select(Function(r) r.Split("|"c)(4)))
-            GridClick(f.sprList, Array.FindIndex(rows, Function(r) r.Contains("00000002")), "제출")
+            DialogAnswerer.PressCell(f.sprList, Array.FindIndex(rows, Function(r) r.Contains("00000002")), f.sprList.ActiveSheet.Columns("제출").Index)
             Assert.Equal({"2026-12-16|00000001|홍길동|01 1진료실|취소"}, Listed(f))
             Assert.Equal({"1", "0"}, {Hcd(cd1, "cd_status"), Hcd(cd2, "cd_status")})
             Assert.Equal(2, CarRows().Count(Function(r) r.EndsWith("|Y")))
-            GridClick(f.sprList, 0, "선택")
+            DialogAnswerer.PressCell(f.sprList, 0, f.sprList.ActiveSheet.Columns("선택").Index)
             f.cmdSubmit1.PerformClick()
             Assert.Empty(Listed(f))
             Assert.Equal({"0", "0"}, {Hcd(cd1, "cd_status"), Hcd(cd2, "cd_status")})
@@ -329,8 +309,8 @@ Public Class HerbsCarTests
 
     <Fact>
     Public Sub PatientListByReceiptNumberAndNothingFoundOpensNoDialog()
-        Db.AgencyWrite("carpcmd", AgencyCar($"{Kiho}|{J1}|20261216|A-1|1|10|H0101|80|N", $"{Kiho}|{J1}|20261220|A-1|2|7|H0101|40|N",
-            $"{Kiho}|{J1}|20261110|Z-9|1|5|H0101|40|N"))
+        Db.AgencyWrite("carpcmd", CarCols, $"{Kiho}|{J1}|20261216|A-1|1|10|H0101|80|N", $"{Kiho}|{J1}|20261220|A-1|2|7|H0101|40|N",
+            $"{Kiho}|{J1}|20261110|Z-9|1|5|H0101|40|N")
         Dim shown As String() = Nothing, title = ""
         Using d As New DialogAnswerer(Sub(f)
                                           title = f.Text : shown = PatientRows(f)

@@ -68,6 +68,18 @@ Public Module Db
         Return If(ds.Tables.Count > 0, ds.Tables(0), New DataTable)
     End Function
 
+    ''' <summary>Writes what the agency holds of one kind from the columns and the rows, each its values joined by "|".</summary>
+    Public Sub AgencyWrite(kind As String, columns As String(), ParamArray rows As String())
+        Dim t As New DataTable
+        For Each c In columns
+            t.Columns.Add(c)
+        Next
+        For Each r In rows
+            t.Rows.Add(r.Split("|"c))
+        Next
+        AgencyWrite(kind, t)
+    End Sub
+
     ''' <summary>Writes the agency's register of one kind (e.g. tgtp, the chronic-disease programme's patients).</summary>
     Public Sub AgencyWrite(kind As String, t As DataTable)
         Dim ds As New DataSet
@@ -136,6 +148,20 @@ Public NotInheritable Class DialogAnswerer
         Next
         Throw New InvalidOperationException($"no button '{nameOrText}' on '{f.Text}'")
     End Function
+
+    ''' <summary>A left mouse press on a grid cell (row -1: the column header), a double click when clicks is 2, where the
+    ''' grid stand-in draws it: a 36 px row header, then the visible columns; the header rows, then 20 px rows.</summary>
+    Public Shared Sub PressCell(spr As FarPoint.Win.Spread.FpSpread, row As Integer, col As Integer, Optional clicks As Integer = 1)
+        Dim s = spr.ActiveSheet, x = 36 + CInt(s.Columns(col).Width) \ 2, y = If(row < 0, -10, row * 20 + 10)
+        For c = 0 To col - 1
+            If s.Columns(c).Visible Then x += CInt(s.Columns(c).Width)
+        Next
+        For r = 0 To s.ColumnHeader.RowCount - 1
+            y += CInt(s.ColumnHeader.Rows.Get(r).Height)
+        Next
+        GetType(Control).GetMethod(If(clicks = 2, "OnMouseDoubleClick", "OnMouseDown"), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(spr, {New MouseEventArgs(MouseButtons.Left, clicks, x, y, 0)})
+    End Sub
 
     Public Shared Function Find(Of T As Control)(f As Control, name As String) As T
         Return AllControls(f).OfType(Of T)().First(Function(c) c.Name = name)
