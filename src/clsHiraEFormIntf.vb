@@ -133,7 +133,7 @@ Public Class clsHiraEFormIntf
             End If
             elements.Add("SEARCH_GUBUN", "1")
             elements.Add("INSUP_TP_CD", insuType)
-            If yuhyung = "07" Then
+            If Trim(yuhyung) = "07" Then
                 elements.Add("ACDT_RCV_NO", acceptNO)
                 elements.Add("DIAG_DD_FROM", "20000101")
                 elements.Add("DIAG_DD_TO", "20991231")

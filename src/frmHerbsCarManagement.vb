@@ -232,7 +232,8 @@ Public Class frmHerbsCarManagement
             Ym = Format(yy, "0000") & Format(mm, "00")
         Loop
 
-        Return unionSql
+        ' A union may drop its parts' own ORDER BY, so a union of months is sorted as a whole.
+        Return unionSql & If(InStr(unionSql, " UNION ALL ") > 0, vbLf & " ORDER BY cd_ymd ASC, cd_chart ASC ", "")
     End Function
 
     ''' <summary>

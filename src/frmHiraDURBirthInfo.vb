@@ -100,11 +100,15 @@ Public Class frmHiraDURBirthInfo
 
 
     Private Sub cmbBabyGubun_DropDown(sender As Object, e As EventArgs) Handles cmbBabyGubun.DropDown
+        Dim wValue As String = get_SelectedValue(cmbBabyGubun, 0)
         babyGubunComboSet()
+        set_SelectedValue(cmbBabyGubun, 0, wValue)
     End Sub
 
     Private Sub cmbBabySeq_DropDown(sender As Object, e As EventArgs) Handles cmbBabySeq.DropDown
+        Dim wValue As String = get_SelectedValue(cmbBabySeq, 0)
         babySeqComboSet()
+        set_SelectedValue(cmbBabySeq, 0, wValue)
     End Sub
 
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click

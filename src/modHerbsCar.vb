@@ -207,7 +207,7 @@ Module modHerbsCar
                     For ix As Integer = 0 To .Rows.Count - 1
                         Dim mV As New herbsCarListRecponseRecord
                         mV.Initialize()
-                        mV.yoyangKiho = Trim(.Rows(ix)("DIAG_DD").Value)
+                        mV.yoyangKiho = Trim(.Rows(ix)("YKIHO").Value)
                         mV.Ymd = Trim(.Rows(ix)("DIAG_DD").Value)
                         mV.SNO = Trim(.Rows(ix)("SNO").Value)
                         mV.Suname = Trim(.Rows(ix)("PAT_NM").Value)

@@ -164,6 +164,7 @@ Module mod출생통보연동
         oFrm.cancelResaon = ""
         oFrm.firstSetting()
         oFrm.ShowDialog()
+        oFrm.Dispose()
 
         Return oFrm.cancelResaon
     End Function

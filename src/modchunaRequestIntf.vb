@@ -311,7 +311,7 @@ Module modchunaRequestIntf
         End Try
     End Function
 
-    Public Function chunaPatientDateSeek(yoyangKiho As String, Jumin As String, Yuhyung As String, Gongsang As String, Ymd As String, Optional acceptNO As String = "") As Boolean
+    Public Function chunaPatientDateSeek(yoyangKiho As String, Jumin As String, Yuhyung As String, Gongsang As String, Ymd As String, Optional acceptNO As String = "", Optional ByRef seekFailed As Boolean = False) As Boolean
         Dim nHira As HIRA.DynamicEntry.ResponseModel.DynamicResponse
         Dim wIndex As Integer = 0
         Dim hYuhyung As String = hiraYuhyungSeek(Yuhyung, Gongsang)
@@ -348,11 +348,13 @@ Module modchunaRequestIntf
                 Next
                 chunaPatientDateSeek = wRtnYN
             Else
+                seekFailed = True
                 chunaPatientDateSeek = False
             End If
             nHira = Nothing
         Catch ex As Exception
             MsgBox("오류가 발생하였습니다.!!" + vbCrLf + vbCrLf + "오류번호 : " & Err.Number & vbCrLf & "오류내용 : " & Err.Description & vbCrLf & "오류함수:chunaPatientDateSeek", MsgBoxStyle.Information, "가 람 시 스 템")
+            seekFailed = True
             chunaPatientDateSeek = False
         End Try
     End Function
@@ -535,6 +537,10 @@ AND jy_jinchal = '{SqlText(jr.Jinchal)}'"
                 Exit Function
             End If
         End If
+
+        ' A re-entered chuna line has a new jyAuto: the visit's unsubmitted row of the old line is
+        ' soft-deleted before the new row is inserted.
+        chunaDcUpdate(ojrR.Auto, ojrR.Chart, ojrR.Ymd)
 
         ' Auto 0 tells chunaListChecking to insert rather than update.
         clR.Auto = 0
@@ -782,10 +788,12 @@ AND jy_jinchal = '{SqlText(jr.Jinchal)}'"
 
     ''' <summary>
     ''' If the agency shows no live record for this patient and date, the entry counts as already
-    ''' withdrawn and True is returned. The local row is then reset anyway.
+    ''' withdrawn and True is returned. The local row is then reset anyway. A failed lookup goes on to
+    ''' the delete request.
     ''' </summary>
     Public Function chunaCancelRequest(clR As chunaListRecord) As Boolean
-        If chunaPatientDateSeek(clR.yoyangKiho, clR.Jumin, clR.Yuhyung, clR.Gongsang, clR.Ymd, clR.acceptNO) = False Then
+        Dim seekFailed As Boolean = False
+        If chunaPatientDateSeek(clR.yoyangKiho, clR.Jumin, clR.Yuhyung, clR.Gongsang, clR.Ymd, clR.acceptNO, seekFailed) = False AndAlso Not seekFailed Then
             chunaCancelRequest = True
             Exit Function
         End If
@@ -897,6 +905,7 @@ Dbg1:
         End If
         chunaSubmitShow = nForm.onSubmit
 
+        nForm.Dispose()
         nForm = Nothing
     End Function
 

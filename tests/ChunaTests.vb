@@ -201,6 +201,14 @@ Public Class ChunaTests
             Assert.Empty(d.Unexpected)
         End Using
         Assert.Equal({"N"}, AgencyDel())
+        ' a lookup that fails is no withdrawal: the delete is tried and its failure asks
+        Db.Exec("UPDATE chunalist SET cl_status = '1'")
+        Directory.Delete(Db.AgentDir, True)
+        Using d As New DialogAnswerer(DialogAnswerer.Click("No"))
+            Assert.False(modchunaRequestIntf.chunaCancelFromAuto(clAuto))
+            Assert.Equal("1", Row(clAuto)("cl_status"))
+            Assert.Contains("삭제실패", d.Seen.Single())
+        End Using
     End Sub
 
     <Fact>
