@@ -75,8 +75,6 @@ Module mod출생통보연동
                                     babySex As String, Optional babyGubun As String = "",
                                     Optional babySeq As String = "", Optional birthTime As String = "") As Boolean
 
-        Const thisFunction_Name = "bilRecordSetting"
-
         With obilM
             .Saup = Saup
             .yoyangKiho = pelnodexModCommon.modCommon.WKSREC(Saup).Yoyangno
@@ -173,7 +171,7 @@ Module mod출생통보연동
 
         ' Any runtime error jumps to the handler, which shows a message; the function then returns
         ' its default, False.
-        On Error GoTo err_Renamed
+        On Error GoTo errHandler
 
         Dim dynamicRequest As New DynamicRequest
 
@@ -210,7 +208,7 @@ Module mod출생통보연동
         End If
 
         Exit Function
-err_Renamed:
+errHandler:
         Call pelnodexModCommon.modCommon.Msg("오류가 발생하였습니다.!!" & vbCrLf & vbCrLf &
                                             "오류번호 : " & Err.Number & vbCrLf &
                                             "오류내용 : " & Err.Description & vbCrLf &
@@ -221,7 +219,7 @@ err_Renamed:
         Const thisFunction_Name = "birthInfoSubmitStatusSend"
 
 
-        On Error GoTo err_Renamed
+        On Error GoTo errHandler
 
         Dim dynamicRequest As New DynamicRequest
 
@@ -249,7 +247,7 @@ err_Renamed:
         End If
 
         Exit Function
-err_Renamed:
+errHandler:
         MsgBox("오류가 발생하였습니다.!!" & vbCrLf & vbCrLf &
                                             "오류번호 : " & Err.Number & vbCrLf &
                                             "오류내용 : " & Err.Description & vbCrLf &
@@ -259,7 +257,7 @@ err_Renamed:
     Public Function birthInfoSubmitCancel(obilM As pelnodexModCommon.birthInfoListModel) As Boolean
         Const thisFunction_Name = "birthInfoSubmitCancel"
 
-        On Error GoTo err_Renamed
+        On Error GoTo errHandler
 
         Dim dynamicRequest As New DynamicRequest
 
@@ -293,7 +291,7 @@ err_Renamed:
         End If
 
         Exit Function
-err_Renamed:
+errHandler:
         Call pelnodexModCommon.modCommon.Msg("오류가 발생하였습니다.!!" & vbCrLf & vbCrLf &
                                             "오류번호 : " & Err.Number & vbCrLf &
                                             "오류내용 : " & Err.Description & vbCrLf &
@@ -319,7 +317,7 @@ err_Renamed:
 
         Const thisFunction_Name = "birthInfoSubmitList"
 
-        On Error GoTo err_Renamed
+        On Error GoTo errHandler
 
         Dim dynamicRequest As New DynamicRequest
 
@@ -365,7 +363,7 @@ err_Renamed:
         End If
 
         Exit Function
-err_Renamed:
+errHandler:
         MsgBox("오류가 발생하였습니다.!!" & vbCrLf & vbCrLf &
                                             "오류번호 : " & Err.Number & vbCrLf &
                                             "오류내용 : " & Err.Description & vbCrLf &
