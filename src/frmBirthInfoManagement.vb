@@ -19,7 +19,6 @@ Public Class frmBirthInfoManagement
         Return True
     End Function
     Private Sub saupComboSet()
-        Dim iLoop As Integer
         Dim SaupCode As String
         Dim Stmt As String
         Dim mySet As DataTable
@@ -53,8 +52,6 @@ Public Class frmBirthInfoManagement
     Private Function bislRecordSetting(ByVal lineStr As String, ByRef obislR As birthInfoSubmitListRecord) As Boolean
 
         Dim strLine() As String
-        Dim iLoop As Integer
-        Dim readStr As String
         obislR.Initialize()
         strLine = Split(lineStr, "|")
         ' Each line must hold at least 17 pipe-separated fields (indexes 0 to 16). Shorter lines,
@@ -70,10 +67,9 @@ Public Class frmBirthInfoManagement
         obislR.babyGubun = strLine(4)
         obislR.babySeq = strLine(5)
         obislR.babySex = strLine(6)
-        readStr = Trim(obislR.babySex)
         ' Only the code "2" maps to F. Any other value, blank included, becomes M, so Key matches
         ' the M/F sex stored on the list model.
-        If readStr = "2" Then
+        If Trim(obislR.babySex) = "2" Then
             obislR.babySex = "F"
         Else
             obislR.babySex = "M"
@@ -96,7 +92,7 @@ Public Class frmBirthInfoManagement
     Private Function submitRecordSeek(ByVal Saup As String, ByVal Symd As String, ByVal Eymd As String, ByVal Status As String) As birthInfoSubmitListRecord()
         Dim iLoop As Integer
         Dim strList As String
-        Dim readLine(), lineString As String
+        Dim readLine() As String
         Dim bislR, bislS() As birthInfoSubmitListRecord
         Dim onecount As Integer
 
@@ -129,8 +125,8 @@ Public Class frmBirthInfoManagement
             ' The comparison ignores case, and the first matching record wins.
             If UCase(obilM.Key) = UCase(bislS(iLoop).Key) Then
                 With obilM
-                    .makeDate = Trim(CStr(bislS(iLoop).mDate))
-                    .submitDate = Trim(CStr(bislS(iLoop).sDate))
+                    .makeDate = Trim(bislS(iLoop).mDate)
+                    .submitDate = Trim(bislS(iLoop).sDate)
                 End With
                 Return
             End If
@@ -156,13 +152,9 @@ Public Class frmBirthInfoManagement
 
         Dim Stmt, Saup, sSymd, sEymd, iStatus As String
         Dim mySet As DataTable
-        Dim iRow, iCol As Integer
-        Dim master() As String
         Dim bislS() As birthInfoSubmitListRecord
         Dim obilM As birthInfoListModel
         Dim indexNo As Integer
-        Dim lastInDate As String
-        Dim eDate As String
 
 
         Saup = csCombo.SelectedValue(Me.cmbSaup, 0)
@@ -233,8 +225,8 @@ Public Class frmBirthInfoManagement
                 CellX(sprList_Sheet1, indexNo, "신생아출생순서").Value = obilM.babySeq
                 ' The first 4 digits are read as HHmm. For example, "1430" becomes "14:30".
                 CellX(sprList_Sheet1, indexNo, "신생아출생시분").Value = Format(Val(Microsoft.VisualBasic.Left(obilM.birthTime, 4)), "00:00")
-                CellX(sprList_Sheet1, indexNo, "생성일시").Value = Trim(CStr(obilM.makeDate))
-                CellX(sprList_Sheet1, indexNo, "제출일시").Value = Trim(CStr(obilM.submitDate))
+                CellX(sprList_Sheet1, indexNo, "생성일시").Value = Trim(obilM.makeDate)
+                CellX(sprList_Sheet1, indexNo, "제출일시").Value = Trim(obilM.submitDate)
                 CellX(sprList_Sheet1, indexNo, "취소사유").Value = obilM.cancelReason
                 ' The record's Auto key rides on this cell's Tag. birthInfoUpdates reads it back,
                 ' so the two must stay on the same column.
@@ -315,15 +307,11 @@ Public Class frmBirthInfoManagement
                                             mnuCancel.ItemClick, _
                                             mnuSubmit.ItemClick
 
-        Dim chFlag As Boolean
-
         Select Case UCase(e.Item.Tag)
             Case "SELECT"
-                chFlag = True
-                Call spreadChecked(chFlag)
+                Call spreadChecked(True)
             Case "DESELECT"
-                chFlag = False
-                Call spreadChecked(chFlag)
+                Call spreadChecked(False)
             Case "SUBMIT"
                 '확정제출
                 Call birthInfoUpdates()
