@@ -44,40 +44,31 @@ Public Class clsHiraEFormIntf
     End Property
 
     Public Function patientChunaCount(ByVal yoyangKiho As String, ByVal Jumin As String, Yuhyung As String, ByVal Gongsang As String, Ymd As String, ByVal acceptNO As String) As Integer
-        Dim nTotal As Integer
-        nTotal = modchunaRequestIntf.chunaPatientCountSeek(yoyangKiho, Jumin, Yuhyung, Gongsang, Ymd, acceptNO)
-        Return nTotal
+        Return modchunaRequestIntf.chunaPatientCountSeek(yoyangKiho, Jumin, Yuhyung, Gongsang, Ymd, acceptNO)
     End Function
 
 
     Public Function chunaPatientDate(ByVal yoyangKiho As String, ByVal Jumin As String, Yuhyung As String, ByVal Gongsang As String, Ymd As String, ByVal acceptNO As String) As Boolean
-        Dim bRet As Boolean
-        bRet = modchunaRequestIntf.chunaPatientDateSeek(yoyangKiho, Jumin, Yuhyung, Gongsang, Ymd, acceptNO)
-        Return bRet
+        Return modchunaRequestIntf.chunaPatientDateSeek(yoyangKiho, Jumin, Yuhyung, Gongsang, Ymd, acceptNO)
     End Function
 
     Public Function chunaListInsert(ByVal ojrR As jrRecord, ByVal ojyR() As jyRecord, ByVal ojsR() As jsRecord, ByVal acceptNO As String, Optional ByVal ousrR As pelnodexVarSetup.clsVarSetup.userRecord = Nothing, Optional ByRef clAuto As Double = 0) As Boolean
-        Dim bRet As Boolean
         ' The shared user record is replaced, with Nothing when ousrR is omitted.
         usrR = ousrR
         ' The chunalist table is prepared before the check uses it.
         TableCreate(myCon, "", WSREC.DBDir, "chunalist")
 
-        bRet = modchunaRequestIntf.chunaListChecking(ojrR, ojyR, ojsR, acceptNO, clAuto)
-        Return bRet
+        Return modchunaRequestIntf.chunaListChecking(ojrR, ojyR, ojsR, acceptNO, clAuto)
     End Function
 
     Public Function chunaHiraSubmit(ByVal clAuto As Double, Optional ByVal ousrR As pelnodexVarSetup.clsVarSetup.userRecord = Nothing) As Boolean
-        Dim bRet As Boolean
         usrR = ousrR
         TableCreate(myCon, "", WSREC.DBDir, "chunalist")
 
-        bRet = modchunaRequestIntf.chunaSubmitShow(clAuto, "0")
-        Return bRet
+        Return modchunaRequestIntf.chunaSubmitShow(clAuto, "0")
     End Function
 
     Public Function chunaManagement(ByVal tPJINCHAL As String, Optional ByVal ousrR As pelnodexVarSetup.clsVarSetup.userRecord = Nothing) As Boolean
-        Dim bRet As Boolean
         usrR = ousrR
         ' PJINCHAL is set before the form's firstSetting runs.
         PJINCHAL = tPJINCHAL
@@ -87,8 +78,7 @@ Public Class clsHiraEFormIntf
         ' The form is shown modelessly, so True means only that it opened, not how the user
         ' finished.
         hSetup.Show()
-        bRet = True
-        Return bRet
+        Return True
     End Function
 
     Public Function chunaHiraCancel(ByVal jrAuto As Double, jyAuto As Double, ByVal Chart As String, ByVal Ymd As String, Optional ByVal ousrR As pelnodexVarSetup.clsVarSetup.userRecord = Nothing) As Boolean

@@ -42,8 +42,7 @@ Public Class frmHEFChunaManagement
         cmbJinchal.Text = "00 전체"
 
         ' listLoad reads the first two characters of each item as the type code.
-        Dim cmb = cmbYuhyung
-        With cmb
+        With cmbYuhyung
             .Items.Clear()
             .Items.Add("00 전체")
             .Items.Add("04 보험+의급")

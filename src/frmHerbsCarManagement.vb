@@ -449,8 +449,7 @@ Public Class frmHerbsCarManagement
 
     Private Sub allChecking(ByVal Col As Integer, ByVal nCheck As Boolean)
         With Me.sprList.ActiveSheet
-            Dim N As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Pos As Integer = 0 To N
+            For Pos As Integer = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 Call oneChecking(Pos, Col, nCheck)
             Next
         End With
@@ -458,11 +457,10 @@ Public Class frmHerbsCarManagement
 
     Private Sub selectCheck(ByVal nCheck As Boolean)
         With Me.sprList.ActiveSheet
-            Dim N As Integer = .ActiveRowIndex
             If pelnodexModComSpread.modComSpread.IsBlockedSpread(Me.sprList, 0) Then
                 Call blockChecking(.Columns("선택").Index, nCheck)
             Else
-                Call oneChecking(N, .Columns("선택").Index, nCheck)
+                Call oneChecking(.ActiveRowIndex, .Columns("선택").Index, nCheck)
             End If
         End With
     End Sub

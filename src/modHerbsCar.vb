@@ -285,21 +285,15 @@ End Module
 
 Public Class cls출생통보연동
     Public Function birthInfoSubmitSend(Saup As String, motherJumin As String, motherName As String, babyJumin As String, babyName As String, babyBirthDay As String, babySex As String, Optional ousrR As userRecord = Nothing, Optional babyGubun As String = "", Optional babySeq As String = "", Optional birthTime As String = "") As Boolean
-        Dim result As Boolean = False
-        result = birthInfoSend(Saup, motherJumin, motherName, babyJumin, babyName, babyBirthDay, babySex, babyGubun, babySeq, birthTime, ousrR)
-        Return result
+        Return birthInfoSend(Saup, motherJumin, motherName, babyJumin, babyName, babyBirthDay, babySex, babyGubun, babySeq, birthTime, ousrR)
     End Function
 
     Public Function birthInfoSubmitStatusSend(bilAuto As Double, Optional ousrR As userRecord = Nothing) As Boolean
-        Dim result As Boolean = False
-        result = birthInfoSatusSend(bilAuto, ousrR)
-        Return result
+        Return birthInfoSatusSend(bilAuto, ousrR)
     End Function
 
     Public Function birthInfoSubmitCancelSend(bilAuto As Double, Optional ousrR As userRecord = Nothing) As Boolean
-        Dim result As Boolean = False
-        result = birthInfoCancelSend(bilAuto, ousrR)
-        Return result
+        Return birthInfoCancelSend(bilAuto, ousrR)
     End Function
 
     Public Function birthInfoSubmitListSend(Saup As String, Symd As String, Eymd As String, Optional ousrR As userRecord = Nothing, Optional sCancel As String = "N", Optional oStatus As String = "") As Boolean

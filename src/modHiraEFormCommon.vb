@@ -10,11 +10,8 @@ Public Class ChunaPatientData
         DelYn = res.GetDataResultByColName(index, "DEL_YN") ' 진료내역상태
         Dim tcount As String = res.GetDataResultByColName(index, "TOT_CNT") ' 총건수
 
-        ' TryParse sets t1 to 0 when TOT_CNT is empty or not a number, so TotalCount ends as 0 in
-        ' that case.
-        Dim t1 As Integer = TotalCount
-        Integer.TryParse(tcount, t1)
-        TotalCount = t1 ' 총건수
+        ' TryParse sets TotalCount to 0 when TOT_CNT is empty or not a number.
+        Integer.TryParse(tcount, TotalCount) ' 총건수
     End Sub
 
 End Class

@@ -892,15 +892,13 @@ Dbg1:
 
     Public Function chunaSubmitShow(clAuto As Double, Optional submitType As String = "0") As Boolean
         Dim nForm = New frmHEFChunaRequest
-        Dim firstState As Boolean = False
 
         '0.요청 1.취소
         nForm.submitType = submitType
         ' Reset before setup, so if firstSetting fails the dialog is not shown and False is
         ' returned.
         nForm.onSubmit = False
-        firstState = nForm.firstSetting(clAuto)
-        If firstState Then
+        If nForm.firstSetting(clAuto) Then
             nForm.ShowDialog()
         End If
         chunaSubmitShow = nForm.onSubmit
