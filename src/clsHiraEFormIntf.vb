@@ -85,7 +85,7 @@ Public Class clsHiraEFormIntf
         Dim oclR As chunaListRecord
         oclR = New chunaListRecord
         ' Without the agency agent folder, the cancel stops here before any database access.
-        If Not Directory.Exists("c:\hira\hiraiea") Then
+        If Not Directory.Exists(HIRAEDIR) Then
             Msg("심평원 Agent 설치후 작업하세요.!!", MessageBoxButtons.OK, 1, "")
             Return False
         End If

@@ -470,9 +470,9 @@ Public Class frmHerbsCarManagement
             Select Case True
                 Case e.ColumnHeader
                     Select Case e.Column
-                        ' Column 8 is the 선택 column. Its header Tag "U" means the last header
-                        ' click checked every row, so the next click clears them all.
-                        Case 8
+                        ' The 선택 header Tag "U" means the last header click checked every row,
+                        ' so the next click clears them all.
+                        Case .Columns("선택").Index
                             Dim nTy As Boolean = IIf(UCase(.ColumnHeader.Cells(0, .Columns("선택").Index).Tag) = "U", False, True)
                             Call allChecking(.Columns("선택").Index, nTy)
 
